@@ -342,6 +342,37 @@ Partial Public NotInheritable Class ThisAddIn
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Adds the "xTuple" popup, tagged sTag, to the active menu bar with one button for each
+    ''' MenuItemN_Click handler. It has no picture: getImage needs COM support that is not there.
+    ''' </summary>
+    Private Sub AddMenuBar()
+        Try
+            cbMenuBar = Application.ActiveExplorer.CommandBars.ActiveMenuBar
+            cbMenu = CType(cbMenuBar.Controls.Add(Office.MsoControlType.msoControlPopup, , , , True), Office.CommandBarPopup)
+            cbMenu.Caption = "xTuple"
+            cbMenu.Tag = sTag
+            cbMenuItem1 = AddMenuItem("xTuple Settings")
+            AddHandler cbMenuItem1.Click, AddressOf MenuItem1_Click
+            cbMenuItem2 = AddMenuItem("About")
+            AddHandler cbMenuItem2.Click, AddressOf MenuItem2_Click
+            cbMenuItem4 = AddMenuItem("Activate")
+            AddHandler cbMenuItem4.Click, AddressOf MenuItem4_Click
+            cbMenuItem3 = AddMenuItem("Sync xTuple --> Outlook")
+            AddHandler cbMenuItem3.Click, AddressOf MenuItem3_Click
+            cbMenuItem5 = AddMenuItem("Sync Outlook --> xTuple")
+            AddHandler cbMenuItem5.Click, AddressOf MenuItem5_Click
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
+    End Sub
+
+    Private Function AddMenuItem(ByVal caption As String) As Office.CommandBarButton
+        Dim button As Office.CommandBarButton = CType(cbMenu.Controls.Add(Office.MsoControlType.msoControlButton, , , , True), Office.CommandBarButton)
+        button.Caption = caption
+        Return button
+    End Function
+
     Private Sub ShowCommandBars()
     End Sub
 

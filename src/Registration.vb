@@ -1,0 +1,3 @@
+Public Class Registration
+    Inherits Form
+End Class
