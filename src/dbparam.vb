@@ -194,6 +194,7 @@ Public Class dbparam
         ThisAddIn.PGhowtoactivate = r1.read_registry_value("SOFTWARE\dravitra.com\xtuple\outlook\", "_howtoactivate", "manual", False)
         ThisAddIn.PGshowstatuswindow = CBshowstatuswindow.Checked.ToString
         ThisAddIn.PGtime = TBtime.Text
+        ThisAddIn.PGadditionaluser = TBadditionaluser.Text
         ' Sync is started here only for the automatic mode. The other modes call nothing.
         If RBauto.Checked Then
             ThisAddIn.activate_sync()
