@@ -38,4 +38,46 @@ Public Class postgres
             Return 0
         End Try
     End Function
+
+    Private conn As OdbcConnection
+
+    ''' <summary>
+    ''' Runs sql with its ? placeholders bound to values, in order, on one connection kept open
+    ''' until pg_close.
+    ''' </summary>
+    Public Function pg_query(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
+        Dim table As New DataTable
+        Using cmd As OdbcCommand = pg_command(sql, values)
+            Using reader As OdbcDataReader = cmd.ExecuteReader()
+                table.Load(reader)
+            End Using
+        End Using
+        Return table
+    End Function
+
+    ''' <summary>
+    ''' Runs sql as pg_query does and gives the number of rows it changed.
+    ''' </summary>
+    Public Function pg_execute(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
+        Using cmd As OdbcCommand = pg_command(sql, values)
+            Return cmd.ExecuteNonQuery()
+        End Using
+    End Function
+
+    Private Function pg_command(ByVal sql As String, ByVal values() As Object) As OdbcCommand
+        If conn Is Nothing Then
+            conn = New OdbcConnection(connection_string())
+            conn.Open()
+        End If
+        Dim cmd As New OdbcCommand(sql, conn)
+        For Each value As Object In values
+            cmd.Parameters.AddWithValue("?", If(value, DBNull.Value))
+        Next
+        Return cmd
+    End Function
+
+    Public Sub pg_close()
+        If conn IsNot Nothing Then conn.Close()
+        conn = Nothing
+    End Sub
 End Class

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Xml.Linq
 Imports System.Reflection
 Imports Microsoft.Office.Core
 Imports Outlook = Microsoft.Office.Interop.Outlook
@@ -12,13 +13,15 @@ Imports Outlook = Microsoft.Office.Interop.Outlook
 Public Module Host
     Public Const Hive As String = "SOFTWARE\dravitra.com\xtuple\outlook\"
     Private menuBar As CommandBar
+    Public StoreFile As String
 
     Public Function Start() As Outlook.Application
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(Hive, False)
         For Each name As String In {"PGserver", "PGdb", "PGport", "PGuser", "PGpass", "PGerror", "PGcontactfolder", "PGincidentsfolder", "PGaccountsfolder", "PGopportunityfolder", "PGtodosfolder", "PGprojecttasksfolder", "PGalarmfolder", "PGadditionaluser", "PGemailaccount"}
             GetType(ThisAddIn).GetField(name).SetValue(Nothing, "")
         Next
-        Dim app As New Outlook.Application(NewStoreFile())
+        StoreFile = NewStoreFile()
+        Dim app As New Outlook.Application(StoreFile)
         If menuBar Is Nothing Then
             OfficeStandIn.AddInLoader.Load(GetType(ThisAddIn).Assembly, app)
             menuBar = app.ActiveExplorer().CommandBars.ActiveMenuBar
@@ -41,6 +44,64 @@ Public Module Host
         Dim popup As CommandBarPopup = CType(menuBar.FindControl(, , "xTuple Menu", True, True), CommandBarPopup)
         Return popup.Controls.Cast(Of CommandBarButton)().Single(Function(b) b.Caption = caption)
     End Function
+
+    ''' <summary>Points the add-in at the test database, emptied.</summary>
+    Public Function Database() As postgres
+        ThisAddIn.PGserver = Env("PGHOST", "127.0.0.1")
+        ThisAddIn.PGport = Env("PGPORT", "5432")
+        ThisAddIn.PGdb = Env("PGDATABASE", "xtuple")
+        ThisAddIn.PGuser = Env("PGUSER", "admin")
+        ThisAddIn.PGpass = Env("PGPASSWORD", "admin")
+        Dim pg As New postgres
+        pg.pg_execute("TRUNCATE comment, cmnttype, alarm, prjtask, todoitem, incdt, cntct, crmacct RESTART IDENTITY")
+        Return pg
+    End Function
+
+    ''' <summary>Creates the seven sync folders under "Personal Folders" and sets them.</summary>
+    Public Sub SetFolders()
+        Dim folders As New myoutlook
+        For Each name As String In {"PGcontactfolder", "PGincidentsfolder", "PGaccountsfolder", "PGopportunityfolder", "PGtodosfolder", "PGprojecttasksfolder", "PGalarmfolder"}
+            folders.create_folder("Personal Folders", name, If(name = "PGcontactfolder", Outlook.OlDefaultFolders.olFolderContacts, Outlook.OlDefaultFolders.olFolderTasks))
+            GetType(ThisAddIn).GetField(name).SetValue(Nothing, "Personal Folders\" & name)
+        Next
+    End Sub
+
+    Public Function Items(ByVal setting As String) As List(Of Object)
+        Dim path As String = CStr(GetType(ThisAddIn).GetField(setting).GetValue(Nothing))
+        Return New myoutlook().find_folder(path).Items.Cast(Of Object)().ToList()
+    End Function
+
+    ''' <summary>Changes the store file as a user of Outlook would, and has Outlook read it again.</summary>
+    Public Sub EditStore(ByVal edit As Action(Of XDocument))
+        Dim doc As XDocument = XDocument.Load(StoreFile)
+        edit(doc)
+        doc.Save(StoreFile)
+        ThisAddIn.trustedapp = New Outlook.Application(StoreFile)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the menu item and waits for the sync to write its status; gives the text of the
+    ''' status window, or Nothing when no window is shown.
+    ''' </summary>
+    Public Function Sync(ByVal caption As String) As String
+        Microsoft.Win32.Registry.CurrentUser.CreateSubKey(Hive).DeleteValue("_status", False)
+        Menu(caption).Execute()
+        WaitFor(Function() Setting("_status", True) IsNot Nothing)
+        Dim window As Form = Application.OpenForms.Cast(Of Form)().SingleOrDefault(Function(f) f.Name = "Progress")
+        If window Is Nothing Then Return Nothing
+        Dim shown As String = window.Controls(0).Text
+        window.Close()
+        Return shown
+    End Function
+
+    Public Sub WaitFor(ByVal done As Func(Of Boolean), Optional ByVal seconds As Integer = 20)
+        Dim until As Date = Date.Now.AddSeconds(seconds)
+        While Not done() AndAlso Date.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Assert.True(done(), "timed out")
+    End Sub
 
     Public Function Env(ByVal name As String, ByVal fallback As String) As String
         Return If(Environment.GetEnvironmentVariable(name), fallback)
