@@ -148,8 +148,11 @@ Public Class Ui
         busy = True
         ' Posted, so that Tick returns and can answer the message boxes that the step shows.
         dialog.BeginInvoke(New Action(Sub()
-                                          If steps.Count > 0 Then steps.Dequeue()(dialog) Else dialog.Close()
-                                          busy = False
+                                          Try
+                                              If steps.Count > 0 Then steps.Dequeue()(dialog) Else dialog.Close()
+                                          Finally
+                                              busy = False
+                                          End Try
                                       End Sub))
     End Sub
 
