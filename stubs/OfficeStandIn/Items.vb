@@ -8,7 +8,7 @@ Namespace Microsoft.Office.Interop.Outlook
 
     Public MustInherit Class OutlookItem
         ''' <summary>Outlook's date for "None".</summary>
-        Public Shared ReadOnly NoDate As New Date(4501, 1, 1)
+        Private Shared ReadOnly NoDate As New Date(4501, 1, 1)
         Private ReadOnly app As Application
         Private ReadOnly folder As XElement
         Friend ReadOnly Node As XElement
