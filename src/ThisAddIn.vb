@@ -402,12 +402,13 @@ Partial Public NotInheritable Class ThisAddIn
         Dim ret As stdole.IPictureDisp = Nothing
         Try
             Dim theIcon As System.Drawing.Icon = My.Resources.exislogo ' click on picture in Properties(resources) cickable dropdown to get name
-            Dim theImageList As New ImageList
-            ' Going through an ImageList turns the icon into an Image at the list's default 16x16
-            ' size before conversion.
-            theImageList.Images.Add(theIcon)
+            Using theImageList As New ImageList
+                ' Going through an ImageList turns the icon into an Image at the list's default 16x16
+                ' size before conversion.
+                theImageList.Images.Add(theIcon)
 
-            ret = ConvertImage.Convert(theImageList.Images(0))
+                ret = ConvertImage.Convert(theImageList.Images(0))
+            End Using
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)

@@ -225,7 +225,7 @@ Public Class dbparam
         ' Folders are deleted only if a server and database were saved before, at least one folder
         ' path is set, and the server or database name differs after trimming, ignoring case. The
         ' first save, or a change of port, user or password alone, never deletes anything.
-        If Not String.IsNullOrEmpty(ThisAddIn.PGserver) AndAlso Not String.IsNullOrEmpty(ThisAddIn.PGdb) AndAlso (Not String.IsNullOrEmpty(ThisAddIn.PGcontactfolder) Or Not String.IsNullOrEmpty(ThisAddIn.PGincidentsfolder) Or Not String.IsNullOrEmpty(ThisAddIn.PGaccountsfolder) Or Not String.IsNullOrEmpty(ThisAddIn.PGopportunityfolder) Or Not String.IsNullOrEmpty(ThisAddIn.PGtodosfolder) Or Not String.IsNullOrEmpty(ThisAddIn.PGprojecttasksfolder)) AndAlso (ThisAddIn.PGserver.Trim.ToUpper <> TBserver.Text.Trim.ToUpper Or ThisAddIn.PGdb.Trim.ToUpper <> TBdatabase.Text.Trim.ToUpper) Then
+        If Not String.IsNullOrEmpty(ThisAddIn.PGserver) AndAlso Not String.IsNullOrEmpty(ThisAddIn.PGdb) AndAlso (Not String.IsNullOrEmpty(ThisAddIn.PGcontactfolder) Or Not String.IsNullOrEmpty(ThisAddIn.PGincidentsfolder) Or Not String.IsNullOrEmpty(ThisAddIn.PGaccountsfolder) Or Not String.IsNullOrEmpty(ThisAddIn.PGopportunityfolder) Or Not String.IsNullOrEmpty(ThisAddIn.PGtodosfolder) Or Not String.IsNullOrEmpty(ThisAddIn.PGprojecttasksfolder) Or Not String.IsNullOrEmpty(ThisAddIn.PGalarmfolder)) AndAlso (ThisAddIn.PGserver.Trim.ToUpper <> TBserver.Text.Trim.ToUpper Or ThisAddIn.PGdb.Trim.ToUpper <> TBdatabase.Text.Trim.ToUpper) Then
             Dim result As DialogResult = MessageBox.Show("You are attempting to change the name of the database and/or server.  This action will remove all existing xTuple folders in outlook because they can not be linked to the new database - New folders will be created. You should run the sync first to ensure that no data is lost. Are you sure you want to continue?", "Continue?", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If (result = DialogResult.Yes) Then
                 ' Two separate confirmations are needed before any folder is removed.
@@ -298,9 +298,9 @@ Public Class dbparam
         r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_enchancedAuthentication", CBencahnced.Checked.ToString, False)
         r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_requireSSL", CBssl.Checked.ToString, False)
         r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_user", TBusername.Text.Trim, False)
-        ' The password is written only in encrypted form. Whatever reads this value back must
-        ' decrypt it with the same key string.
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_silicone", r1.EncryptString128Bit(TBpassword.Text.Trim, "ENCRYPTION_KEY_PLACEHOLDER"), False)
+        ' The password is written only in protected form, readable by this Windows user alone.
+        ' Whatever reads this value back must unprotect it with the same key string.
+        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_silicone", r1.ProtectString(TBpassword.Text.Trim, "ENCRYPTION_KEY_PLACEHOLDER"), False)
 
         Return True
     End Function
@@ -560,14 +560,18 @@ Public Class dbparam
         If TabControl1.SelectedIndex = e.Index Then
             br = New SolidBrush(BackColor)
             g.FillRectangle(br, e.Bounds)
+            br.Dispose()
             br = New SolidBrush(tp.ForeColor)
             g.DrawString(s, TabControl1.Font, br, tr, strFormat)
         Else
             br = New SolidBrush(Color.Transparent)
             g.FillRectangle(br, e.Bounds)
+            br.Dispose()
             br = New SolidBrush(Color.Black)
             g.DrawString(s, TabControl1.Font, br, tr, strFormat)
         End If
+        br.Dispose()
+        strFormat.Dispose()
 
     End Sub
 

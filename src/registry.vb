@@ -32,8 +32,8 @@ Public Class registry
     End Sub
 
     ''' <summary>
-    ''' Fills the connection settings from the registry; the password is stored encrypted with the
-    ''' key string that the settings dialog uses.
+    ''' Fills the connection settings from the registry; the password is stored as ProtectString
+    ''' gives it, with the key string that the settings dialog uses.
     ''' </summary>
     Public Sub set_pg_values(ByRef db As String, ByRef server As String, ByRef port As String, ByRef enhanced As Boolean, ByRef ssl As Boolean, ByRef user As String, ByRef pass As String, ByRef time As String)
         db = read_registry_value(ThisAddIn.CNSTregistryhive, "_database", "", False)
@@ -43,9 +43,28 @@ Public Class registry
         ssl = CBool(read_registry_value(ThisAddIn.CNSTregistryhive, "_requireSSL", CStr(False), False))
         user = read_registry_value(ThisAddIn.CNSTregistryhive, "_user", "", False)
         Dim secret As String = read_registry_value(ThisAddIn.CNSTregistryhive, "_silicone", "", False)
-        pass = If(secret = "", "", DecryptString128Bit(secret, CNSTencryptionkey))
+        pass = If(secret = "", "", UnprotectString(secret, CNSTencryptionkey))
         time = read_registry_value(ThisAddIn.CNSTregistryhive, "_time", "", False)
     End Sub
+
+    ''' <summary>
+    ''' Protected for the current Windows user (DPAPI), keytext being extra entropy: only that user
+    ''' on this machine can read it back.
+    ''' </summary>
+    Public Function ProtectString(ByVal text As String, ByVal keytext As String) As String
+        Return Convert.ToBase64String(ProtectedData.Protect(Encoding.UTF8.GetBytes(text), Encoding.UTF8.GetBytes(keytext), DataProtectionScope.CurrentUser))
+    End Function
+
+    ''' <summary>
+    ''' Also reads a value that an earlier version stored with EncryptString128Bit.
+    ''' </summary>
+    Public Function UnprotectString(ByVal secret As String, ByVal keytext As String) As String
+        Try
+            Return Encoding.UTF8.GetString(ProtectedData.Unprotect(Convert.FromBase64String(secret), Encoding.UTF8.GetBytes(keytext), DataProtectionScope.CurrentUser))
+        Catch ex As CryptographicException
+            Return DecryptString128Bit(secret, keytext)
+        End Try
+    End Function
 
     ''' <summary>
     ''' AES with a 128-bit key drawn from keytext; the random IV leads the Base64 text.

@@ -51,6 +51,12 @@ Public Class SettingsTests
         Assert.Equal("Connection saved", run.Messages(0))
         Assert.Equal(Host.Env("PGHOST", "127.0.0.1"), Host.Setting("_server"))
         Assert.DoesNotContain("pa ss", Host.Setting("_silicone"))
+        Dim opened As String = Nothing
+        Try
+            opened = New registry().DecryptString128Bit(Host.Setting("_silicone"), "ENCRYPTION_KEY_PLACEHOLDER")
+        Catch ex As Exception
+        End Try
+        Assert.NotEqual("pa ss", opened)
         Dim db As String = "", server As String = "", port As String = "", user As String = "", pass As String = "", time As String = ""
         Dim enhanced, ssl As Boolean
         Call New registry().set_pg_values(db, server, port, enhanced, ssl, user, pass, time)
