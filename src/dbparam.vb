@@ -129,13 +129,13 @@ Public Class dbparam
         Else
             CBshowstatuswindow.Checked = False
         End If
-        populate_tree_view("xTupleContacts", TVfolders, Outlook.OlItemType.olContactItem, ThisAddIn.PGcontactfolder)
-        populate_tree_view("xTupleIncidents", TVincidents, Outlook.OlItemType.olTaskItem, ThisAddIn.PGincidentsfolder)
-        populate_tree_view("xTupleAccounts", TVaccounts, Outlook.OlItemType.olTaskItem, ThisAddIn.PGaccountsfolder)
-        populate_tree_view("xTupleOpportunity", TVopportunities, Outlook.OlItemType.olTaskItem, ThisAddIn.PGopportunityfolder)
-        populate_tree_view("xTupleAlarms", TValarms, Outlook.OlItemType.olTaskItem, ThisAddIn.PGalarmfolder)
-        populate_tree_view("xTupleToDos", TVtodos, Outlook.OlItemType.olTaskItem, ThisAddIn.PGtodosfolder)
-        populate_tree_view("xTupleProjectTasks", TVprojects, Outlook.OlItemType.olTaskItem, ThisAddIn.PGprojecttasksfolder)
+        populate_tree_view(ThisAddIn.CNSTcontactfoldername, TVfolders, Outlook.OlItemType.olContactItem, ThisAddIn.PGcontactfolder)
+        populate_tree_view(ThisAddIn.CNSTincidentfoldername, TVincidents, Outlook.OlItemType.olTaskItem, ThisAddIn.PGincidentsfolder)
+        populate_tree_view(ThisAddIn.CNSTaccountfoldername, TVaccounts, Outlook.OlItemType.olTaskItem, ThisAddIn.PGaccountsfolder)
+        populate_tree_view(ThisAddIn.CNSTopportunityfoldername, TVopportunities, Outlook.OlItemType.olTaskItem, ThisAddIn.PGopportunityfolder)
+        populate_tree_view(ThisAddIn.CNSTalarmfoldername, TValarms, Outlook.OlItemType.olTaskItem, ThisAddIn.PGalarmfolder)
+        populate_tree_view(ThisAddIn.CNSTtodosfoldername, TVtodos, Outlook.OlItemType.olTaskItem, ThisAddIn.PGtodosfolder)
+        populate_tree_view(ThisAddIn.CNSTprojecttasks, TVprojects, Outlook.OlItemType.olTaskItem, ThisAddIn.PGprojecttasksfolder)
         populate_email_account(ThisAddIn.PGemailaccount)
 
         ' An unknown or empty stored value leaves all three options unchecked. set_options then
@@ -150,7 +150,7 @@ Public Class dbparam
         End Select
 
         Dim r1 As New registry
-        Me.LBprocessmessage.Text = r1.read_registry_value("SOFTWARE\dravitra.com\xtuple\outlook\", "_status", "No Status available", True)
+        Me.LBprocessmessage.Text = r1.read_registry_value(ThisAddIn.CNSTregistryhive, "_status", "No Status available", True)
         Me.LBexpiration.Text = "Product Expiration Date: " & ThisAddIn.PGexpirationDate
 
         ' IsNumeric is checked first so that CInt never sees text it cannot convert. A missing,
@@ -176,22 +176,22 @@ Public Class dbparam
     End Sub
     Private Sub set_options()
         Dim r1 As New registry
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_time", TBtime.Text.Trim, False)
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_additionaluser", TBadditionaluser.Text, False)
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_showstatuswindow", CBshowstatuswindow.Checked.ToString, False)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_time", TBtime.Text.Trim, False)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_additionaluser", TBadditionaluser.Text, False)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_showstatuswindow", CBshowstatuswindow.Checked.ToString, False)
 
         If RBmanual.Checked Then
-            r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_howtoactivate", "manual", False)
+            r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_howtoactivate", "manual", False)
         End If
         If RBauto.Checked Then
-            r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_howtoactivate", "auto", False)
+            r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_howtoactivate", "auto", False)
         End If
         If RBstart.Checked Then
-            r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_howtoactivate", "start", False)
+            r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_howtoactivate", "start", False)
         End If
         ' The mode is read back from the registry rather than taken from the buttons. If none was
         ' ever written, it defaults to "manual".
-        ThisAddIn.PGhowtoactivate = r1.read_registry_value("SOFTWARE\dravitra.com\xtuple\outlook\", "_howtoactivate", "manual", False)
+        ThisAddIn.PGhowtoactivate = r1.read_registry_value(ThisAddIn.CNSTregistryhive, "_howtoactivate", "manual", False)
         ThisAddIn.PGshowstatuswindow = CBshowstatuswindow.Checked.ToString
         ThisAddIn.PGtime = TBtime.Text
         ThisAddIn.PGadditionaluser = TBadditionaluser.Text
@@ -203,7 +203,7 @@ Public Class dbparam
         ' "3.5" gives 4.
         If IsNumeric(TBsyncbackdays.Text.Trim) Then
             ThisAddIn.PGsyncbackdays = CInt(TBsyncbackdays.Text)
-            r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_syncbackdays", TBsyncbackdays.Text, False)
+            r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_syncbackdays", TBsyncbackdays.Text, False)
         Else
             ' Invalid input falls back to -7 in memory only. The registry keeps its previous
             ' value.
@@ -211,7 +211,7 @@ Public Class dbparam
             ThisAddIn.PGsyncbackdays = -7
         End If
 
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_contactusersync", CStr(CBcontactsync.SelectedItem), False)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_contactusersync", CStr(CBcontactsync.SelectedItem), False)
         ThisAddIn.PGcontactusersync = CStr(CBcontactsync.SelectedItem)
 
     End Sub
@@ -292,15 +292,15 @@ Public Class dbparam
         ThisAddIn.PGdb = TBdatabase.Text
 
         Dim r1 As New registry
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_server", TBserver.Text.Trim, False)
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_database", TBdatabase.Text.Trim, False)
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_port", TBport.Text.Trim, False)
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_enchancedAuthentication", CBencahnced.Checked.ToString, False)
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_requireSSL", CBssl.Checked.ToString, False)
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_user", TBusername.Text.Trim, False)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_server", TBserver.Text.Trim, False)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_database", TBdatabase.Text.Trim, False)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_port", TBport.Text.Trim, False)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_enchancedAuthentication", CBencahnced.Checked.ToString, False)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_requireSSL", CBssl.Checked.ToString, False)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_user", TBusername.Text.Trim, False)
         ' The password is written only in protected form, readable by this Windows user alone.
         ' Whatever reads this value back must unprotect it with the same key string.
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_silicone", r1.ProtectString(TBpassword.Text.Trim, "ENCRYPTION_KEY_PLACEHOLDER"), False)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_silicone", r1.ProtectString(TBpassword.Text.Trim, "ENCRYPTION_KEY_PLACEHOLDER"), False)
 
         Return True
     End Function
@@ -332,10 +332,10 @@ Public Class dbparam
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim r1 As New registry
         ' The email flag is always saved. The account is saved only when one is selected.
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_EmailOn", CBsyncemail.Checked.ToString, False)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_EmailOn", CBsyncemail.Checked.ToString, False)
         ThisAddIn.PGsyncemail = CBsyncemail.Checked
         If Not CMBemailaccount.SelectedItem Is Nothing Then
-            r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_EmailAccount", CStr(CMBemailaccount.SelectedItem), False)
+            r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_EmailAccount", CStr(CMBemailaccount.SelectedItem), False)
             ThisAddIn.PGemailaccount = CStr(CMBemailaccount.SelectedItem)
         End If
         MessageBox.Show("Email Options saved")
@@ -362,8 +362,8 @@ Public Class dbparam
             ' A level 0 node is a store, so the fixed-name folder is created under it. A deeper
             ' node is an existing folder and is reused by its path.
             If TVfolders.SelectedNode.Level = 0 Then
-                myoutlook1.create_folder(TVfolders.SelectedNode.Name, "xTupleContacts", Outlook.OlDefaultFolders.olFolderContacts)
-                ThisAddIn.PGcontactfolder = TVfolders.SelectedNode.Name.Trim & "\xTupleContacts"
+                myoutlook1.create_folder(TVfolders.SelectedNode.Name, ThisAddIn.CNSTcontactfoldername, Outlook.OlDefaultFolders.olFolderContacts)
+                ThisAddIn.PGcontactfolder = TVfolders.SelectedNode.Name.Trim & "\" & ThisAddIn.CNSTcontactfoldername
             Else
                 ThisAddIn.PGcontactfolder = TVfolders.SelectedNode.FullPath.Trim
             End If
@@ -371,9 +371,9 @@ Public Class dbparam
 
         ' This runs even with no node selected, rewriting the current value unchanged.
         Dim r1 As New registry
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_contactfolder", ThisAddIn.PGcontactfolder, False)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_contactfolder", ThisAddIn.PGcontactfolder, False)
         ' The tree is rebuilt so a newly created folder appears and is selected.
-        populate_tree_view("xTupleContacts", TVfolders, Outlook.OlItemType.olContactItem, ThisAddIn.PGcontactfolder)
+        populate_tree_view(ThisAddIn.CNSTcontactfoldername, TVfolders, Outlook.OlItemType.olContactItem, ThisAddIn.PGcontactfolder)
         ' The folder is resolved again here, which is what shows whether the creation above
         ' worked.
         test_account(ThisAddIn.PGcontactfolder, Outlook.OlItemType.olContactItem)
@@ -394,15 +394,15 @@ Public Class dbparam
         If Not TVincidents.SelectedNode Is Nothing Then
             If TVincidents.SelectedNode.Level = 0 Then
                 Dim myoutlook1 As New myoutlook
-                myoutlook1.create_folder(TVincidents.SelectedNode.Name, "xTupleIncidents", Outlook.OlDefaultFolders.olFolderTasks)
-                ThisAddIn.PGincidentsfolder = TVincidents.SelectedNode.Name.Trim & "\xTupleIncidents"
+                myoutlook1.create_folder(TVincidents.SelectedNode.Name, ThisAddIn.CNSTincidentfoldername, Outlook.OlDefaultFolders.olFolderTasks)
+                ThisAddIn.PGincidentsfolder = TVincidents.SelectedNode.Name.Trim & "\" & ThisAddIn.CNSTincidentfoldername
             Else
                 ThisAddIn.PGincidentsfolder = TVincidents.SelectedNode.FullPath.Trim
             End If
         End If
         Dim r1 As New registry
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_incidentsfolder", ThisAddIn.PGincidentsfolder, False)
-        populate_tree_view("xTupleIncidents", TVincidents, Outlook.OlItemType.olTaskItem, ThisAddIn.PGincidentsfolder)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_incidentsfolder", ThisAddIn.PGincidentsfolder, False)
+        populate_tree_view(ThisAddIn.CNSTincidentfoldername, TVincidents, Outlook.OlItemType.olTaskItem, ThisAddIn.PGincidentsfolder)
         test_account(ThisAddIn.PGincidentsfolder, Outlook.OlItemType.olTaskItem)
     End Sub
 
@@ -410,15 +410,15 @@ Public Class dbparam
         If Not TVaccounts.SelectedNode Is Nothing Then
             If TVaccounts.SelectedNode.Level = 0 Then
                 Dim myoutlook1 As New myoutlook
-                myoutlook1.create_folder(TVaccounts.SelectedNode.Name, "xTupleAccounts", Outlook.OlDefaultFolders.olFolderTasks)
-                ThisAddIn.PGaccountsfolder = TVaccounts.SelectedNode.Name.Trim & "\xTupleAccounts"
+                myoutlook1.create_folder(TVaccounts.SelectedNode.Name, ThisAddIn.CNSTaccountfoldername, Outlook.OlDefaultFolders.olFolderTasks)
+                ThisAddIn.PGaccountsfolder = TVaccounts.SelectedNode.Name.Trim & "\" & ThisAddIn.CNSTaccountfoldername
             Else
                 ThisAddIn.PGaccountsfolder = TVaccounts.SelectedNode.FullPath.Trim
             End If
         End If
         Dim r1 As New registry
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_accountsfolder", ThisAddIn.PGaccountsfolder, False)
-        populate_tree_view("xTupleAccounts", TVaccounts, Outlook.OlItemType.olTaskItem, ThisAddIn.PGaccountsfolder)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_accountsfolder", ThisAddIn.PGaccountsfolder, False)
+        populate_tree_view(ThisAddIn.CNSTaccountfoldername, TVaccounts, Outlook.OlItemType.olTaskItem, ThisAddIn.PGaccountsfolder)
         test_account(ThisAddIn.PGaccountsfolder, Outlook.OlItemType.olTaskItem)
     End Sub
 
@@ -426,15 +426,15 @@ Public Class dbparam
         If Not TVopportunities.SelectedNode Is Nothing Then
             If TVopportunities.SelectedNode.Level = 0 Then
                 Dim myoutlook1 As New myoutlook
-                myoutlook1.create_folder(TVopportunities.SelectedNode.Name, "xTupleOpportunity", Outlook.OlDefaultFolders.olFolderTasks)
-                ThisAddIn.PGopportunityfolder = TVopportunities.SelectedNode.Name.Trim & "\xTupleOpportunity"
+                myoutlook1.create_folder(TVopportunities.SelectedNode.Name, ThisAddIn.CNSTopportunityfoldername, Outlook.OlDefaultFolders.olFolderTasks)
+                ThisAddIn.PGopportunityfolder = TVopportunities.SelectedNode.Name.Trim & "\" & ThisAddIn.CNSTopportunityfoldername
             Else
                 ThisAddIn.PGopportunityfolder = TVopportunities.SelectedNode.FullPath.Trim
             End If
         End If
         Dim r1 As New registry
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_opportunityfolder", ThisAddIn.PGopportunityfolder, False)
-        populate_tree_view("xTupleOpportunity", TVopportunities, Outlook.OlItemType.olTaskItem, ThisAddIn.PGopportunityfolder)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_opportunityfolder", ThisAddIn.PGopportunityfolder, False)
+        populate_tree_view(ThisAddIn.CNSTopportunityfoldername, TVopportunities, Outlook.OlItemType.olTaskItem, ThisAddIn.PGopportunityfolder)
         test_account(ThisAddIn.PGopportunityfolder, Outlook.OlItemType.olTaskItem)
     End Sub
 
@@ -442,15 +442,15 @@ Public Class dbparam
         If Not TValarms.SelectedNode Is Nothing Then
             If TValarms.SelectedNode.Level = 0 Then
                 Dim myoutlook1 As New myoutlook
-                myoutlook1.create_folder(TValarms.SelectedNode.Name, "xTupleAlarms", Outlook.OlDefaultFolders.olFolderTasks)
-                ThisAddIn.PGalarmfolder = TValarms.SelectedNode.Name.Trim & "\xTupleAlarms"
+                myoutlook1.create_folder(TValarms.SelectedNode.Name, ThisAddIn.CNSTalarmfoldername, Outlook.OlDefaultFolders.olFolderTasks)
+                ThisAddIn.PGalarmfolder = TValarms.SelectedNode.Name.Trim & "\" & ThisAddIn.CNSTalarmfoldername
             Else
                 ThisAddIn.PGalarmfolder = TValarms.SelectedNode.FullPath.Trim
             End If
         End If
         Dim r1 As New registry
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_alarmsfolder", ThisAddIn.PGalarmfolder, False)
-        populate_tree_view("xTupleAlarms", TValarms, Outlook.OlItemType.olTaskItem, ThisAddIn.PGalarmfolder)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_alarmsfolder", ThisAddIn.PGalarmfolder, False)
+        populate_tree_view(ThisAddIn.CNSTalarmfoldername, TValarms, Outlook.OlItemType.olTaskItem, ThisAddIn.PGalarmfolder)
         test_account(ThisAddIn.PGalarmfolder, Outlook.OlItemType.olTaskItem)
     End Sub
 
@@ -505,15 +505,15 @@ Public Class dbparam
         If Not TVtodos.SelectedNode Is Nothing Then
             If TVtodos.SelectedNode.Level = 0 Then
                 Dim myoutlook1 As New myoutlook
-                myoutlook1.create_folder(TVtodos.SelectedNode.Name, "xTupleToDos", Outlook.OlDefaultFolders.olFolderTasks)
-                ThisAddIn.PGtodosfolder = TVtodos.SelectedNode.Name.Trim & "\xTupleToDos"
+                myoutlook1.create_folder(TVtodos.SelectedNode.Name, ThisAddIn.CNSTtodosfoldername, Outlook.OlDefaultFolders.olFolderTasks)
+                ThisAddIn.PGtodosfolder = TVtodos.SelectedNode.Name.Trim & "\" & ThisAddIn.CNSTtodosfoldername
             Else
                 ThisAddIn.PGtodosfolder = TVtodos.SelectedNode.FullPath.Trim
             End If
         End If
         Dim r1 As New registry
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_todosunassignedfolder", ThisAddIn.PGtodosfolder, False)
-        populate_tree_view("xTupleToDos", TVtodos, Outlook.OlItemType.olTaskItem, ThisAddIn.PGtodosfolder)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_todosunassignedfolder", ThisAddIn.PGtodosfolder, False)
+        populate_tree_view(ThisAddIn.CNSTtodosfoldername, TVtodos, Outlook.OlItemType.olTaskItem, ThisAddIn.PGtodosfolder)
         test_account(ThisAddIn.PGtodosfolder, Outlook.OlItemType.olTaskItem)
     End Sub
 
@@ -521,15 +521,15 @@ Public Class dbparam
         If Not TVprojects.SelectedNode Is Nothing Then
             If TVprojects.SelectedNode.Level = 0 Then
                 Dim myoutlook1 As New myoutlook
-                myoutlook1.create_folder(TVprojects.SelectedNode.Name, "xTupleProjectTasks", Outlook.OlDefaultFolders.olFolderTasks)
-                ThisAddIn.PGprojecttasksfolder = TVprojects.SelectedNode.Name.Trim & "\xTupleProjectTasks"
+                myoutlook1.create_folder(TVprojects.SelectedNode.Name, ThisAddIn.CNSTprojecttasks, Outlook.OlDefaultFolders.olFolderTasks)
+                ThisAddIn.PGprojecttasksfolder = TVprojects.SelectedNode.Name.Trim & "\" & ThisAddIn.CNSTprojecttasks
             Else
                 ThisAddIn.PGprojecttasksfolder = TVprojects.SelectedNode.FullPath.Trim
             End If
         End If
         Dim r1 As New registry
-        r1.write_registry_valye("SOFTWARE\dravitra.com\xtuple\outlook\", "_projecttaskfolder", ThisAddIn.PGprojecttasksfolder, False)
-        populate_tree_view("xTupleProjectTasks", TVprojects, Outlook.OlItemType.olTaskItem, ThisAddIn.PGprojecttasksfolder)
+        r1.write_registry_valye(ThisAddIn.CNSTregistryhive, "_projecttaskfolder", ThisAddIn.PGprojecttasksfolder, False)
+        populate_tree_view(ThisAddIn.CNSTprojecttasks, TVprojects, Outlook.OlItemType.olTaskItem, ThisAddIn.PGprojecttasksfolder)
         test_account(ThisAddIn.PGprojecttasksfolder, Outlook.OlItemType.olTaskItem)
     End Sub
 

@@ -11,7 +11,7 @@ Imports Outlook = Microsoft.Office.Interop.Outlook
 ''' with an empty store, no settings and, through Ui, a user who answers the dialogs.
 ''' </summary>
 Public Module Host
-    Public Const Hive As String = "SOFTWARE\dravitra.com\xtuple\outlook\"
+    Public Const Hive As String = ThisAddIn.CNSTregistryhive
     Private menuBar As CommandBar
     Public StoreFile As String
 
