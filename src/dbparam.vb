@@ -7,9 +7,7 @@ Public Class dbparam
     ''' </summary>
     Sub populate_email_account(ByVal thisaccount As String)
         Dim FLD As Outlook.MAPIFolder
-        Dim MyOlApp As Outlook.Application
-        MyOlApp = ThisAddIn.trustedapp
-        Dim MAPIApp As Outlook.NameSpace = MyOlApp.Session
+        Dim MAPIApp As Outlook.NameSpace = ThisAddIn.trustedapp.Session
         CMBemailaccount.Items.Clear()
         For i = 1 To MAPIApp.Folders.Count
             Try
@@ -39,11 +37,9 @@ Public Class dbparam
     Sub populate_tree_view(ByVal foldername As String, ByRef TV As TreeView, ByVal MOT As Outlook.OlItemType, ByVal selectedfoldername As String)
         Dim FLD As Outlook.MAPIFolder
         Dim SubFLD As Outlook.MAPIFolder
-        Dim MyOlApp As Outlook.Application
         Try
             TV.Nodes.Clear()
-            MyOlApp = ThisAddIn.trustedapp
-            Dim MAPIApp As Outlook.NameSpace = MyOlApp.Session
+            Dim MAPIApp As Outlook.NameSpace = ThisAddIn.trustedapp.Session
             For i = 1 To MAPIApp.Folders.Count
                 Dim treeNodeFolder As New TreeNode
                 ' A store that cannot be read is reported and skipped, so the remaining stores are
@@ -307,14 +303,11 @@ Public Class dbparam
     Private Sub BTtestconnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTtestconnection.Click
         ' The settings are saved before the test runs, so they stay saved even when the test
         ' fails.
-        Dim b As Boolean = set_connection()
-        If b Then
-            Dim test_count As Integer
+        If set_connection() Then
             Dim pg1 As New postgres
-            test_count = pg1.pg_table_count
             ' A table count of zero counts as failure. The reason shown is whatever was last
             ' stored in PGerror.
-            If test_count > 0 Then
+            If pg1.pg_table_count > 0 Then
                 MessageBox.Show("Success!!")
             Else
                 MessageBox.Show("Failure: " & ThisAddIn.PGerror & ". Please check your credentials. Also make sure that the Postgres ODBC driver is installed")
@@ -323,8 +316,7 @@ Public Class dbparam
     End Sub
 
     Private Sub BTok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTok.Click
-        Dim b As Boolean = set_connection()
-        If b Then
+        If set_connection() Then
             MessageBox.Show("Connection saved")
         End If
     End Sub
@@ -342,10 +334,10 @@ Public Class dbparam
     End Sub
 
     ''' <summary>
-    ''' This handles KeyPress despite its name. It lets through digits, control keys such as
-    ''' Backspace, and one decimal point. A second "." is rejected while one is present.
+    ''' Lets through digits, control keys such as Backspace, and one decimal point. A second "."
+    ''' is rejected while one is present.
     ''' </summary>
-    Private Sub TBtime_TextChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TBtime.KeyPress
+    Private Sub TBtime_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TBtime.KeyPress
         If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or ((e.KeyChar = ".") And (TBtime.Text.IndexOf(".") < 0))) Then
             e.Handled = True
         End If
@@ -383,8 +375,7 @@ Public Class dbparam
     ''' </summary>
     Sub test_account(ByVal foldername As String, ByVal foldertype As Outlook.OlItemType)
         Dim myoutlook1 As New myoutlook
-        Dim folder2 As String = myoutlook1.get_folder(foldername, foldertype)
-        If String.IsNullOrEmpty(folder2) Then
+        If String.IsNullOrEmpty(myoutlook1.get_folder(foldername, foldertype)) Then
             MsgBox("ERROR: I could not create the necessary xTuple folder. This may be an IMAP type folder which can not be used for xTuple. Please try another email account for synchronization, or created\ a new outlook file by going into the control panel and running the mail configurator.")
         Else
             MessageBox.Show("Current sync folder set to: " + foldername)
@@ -467,7 +458,7 @@ Public Class dbparam
     ''' folder page and 2 is the page holding TabControl2. Reordering the tabs changes the meaning
     ''' of these cases.
     ''' </summary>
-    Private Sub TabPage3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.Selected
+    Private Sub TabControl1_Selected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.Selected
         Select Case TabControl1.SelectedIndex
             Case Is = 1
                 TVfolders.Select()
@@ -484,7 +475,7 @@ Public Class dbparam
     ''' <summary>
     ''' The indexes follow the order in which the pages were added to TabControl2.
     ''' </summary>
-    Private Sub TOIA_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl2.GotFocus
+    Private Sub TabControl2_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl2.GotFocus
         Select Case TabControl2.SelectedIndex
             Case Is = 0
                 TVincidents.Select()
