@@ -389,9 +389,7 @@ Partial Public NotInheritable Class ThisAddIn
 
         Public Shared Function Convert(ByVal Image As System.Drawing.Image) As stdole.IPictureDisp
 
-            Dim oPictDisp As stdole.IPictureDisp = _
-            CType(AxHost.GetIPictureFromPicture(Image), stdole.IPictureDisp)
-            Convert = oPictDisp
+            Convert = CType(AxHost.GetIPictureFromPicture(Image), stdole.IPictureDisp)
         End Function
     End Class
 
