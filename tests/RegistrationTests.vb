@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' J10: Activate, through the menu, against the stand-in license server, which refuses every key.
+''' Activate, through the menu, against the stand-in license server, which refuses every key.
 ''' </summary>
 Public Class RegistrationTests
 
@@ -19,7 +19,7 @@ Public Class RegistrationTests
     End Sub
 
     <Fact>
-    Public Sub J10_activate_shows_the_refusal_and_stores_nothing()
+    Public Sub activate_shows_the_refusal_and_stores_nothing()
         Activate()
         Assert.Equal("Activation refused: the license key KEY-1-2 is not valid.", AppDomain.CurrentDomain.GetData("answer"))
         Assert.Null(Host.Setting("_seltevan1", True))

@@ -2,7 +2,7 @@ Imports Microsoft.Office.Core
 Imports Outlook = Microsoft.Office.Interop.Outlook
 
 ''' <summary>
-''' J1-J9: loading the add-in, the settings dialog and the About box, through the menu.
+''' Loading the add-in, the settings dialog and the About box, through the menu.
 ''' </summary>
 Public Class SettingsTests
     Private Shared ReadOnly None As DialogResult() = {}
@@ -17,7 +17,7 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub J1_load_reads_the_settings_and_adds_the_xTuple_menu()
+    Public Sub load_reads_the_settings_and_adds_the_xTuple_menu()
         Dim r As New registry
         r.write_registry_valye(Host.Hive, "_server", "db.example", False)
         r.write_registry_valye(Host.Hive, "_silicone", r.EncryptString128Bit("s3cret", "ENCRYPTION_KEY_PLACEHOLDER"), False)
@@ -43,7 +43,7 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub J2_login_save_stores_the_settings_with_the_password_encrypted()
+    Public Sub login_save_stores_the_settings_with_the_password_encrypted()
         Dim run As Ui = Ui.Click("xTuple Settings", None, Sub(f)
                                                              FillLogin(f, "pa ss")
                                                              Ui.Press(f, "BTok")
@@ -99,7 +99,7 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub J3_test_connection_says_success_or_the_reason_of_the_failure()
+    Public Sub test_connection_says_success_or_the_reason_of_the_failure()
         Dim ok As Ui = Ui.Click("xTuple Settings", None, Sub(f)
                                                              FillLogin(f, Host.Env("PGPASSWORD", "admin"))
                                                              Ui.Press(f, "BTtestconnection")
@@ -114,7 +114,7 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub J4_J5_each_folder_save_creates_its_folder_under_the_store()
+    Public Sub each_folder_save_creates_its_folder_under_the_store()
         Dim folders As String(,) = {{"TVfolders", "BTcreateuse", "xTupleContacts", "_contactfolder"}, {"TVincidents", "BTcreateincidentfolder", "xTupleIncidents", "_incidentsfolder"}, {"TVaccounts", "BTcreateaccounts", "xTupleAccounts", "_accountsfolder"}, {"TVopportunities", "BTcreateopportunities", "xTupleOpportunity", "_opportunityfolder"}, {"TValarms", "BTcreatealarms", "xTupleAlarms", "_alarmsfolder"}, {"TVtodos", "BTtodos", "xTupleToDos", "_todosunassignedfolder"}, {"TVprojects", "BTprojects", "xTupleProjectTasks", "_projecttaskfolder"}}
         For i As Integer = 0 To folders.GetLength(0) - 1
             Dim tree As String = folders(i, 0), button As String = folders(i, 1), path As String = "Personal Folders\" & folders(i, 2)
@@ -140,7 +140,7 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub J6_J7_sync_and_email_options_are_stored_and_read_back()
+    Public Sub sync_and_email_options_are_stored_and_read_back()
         Ui.Click("xTuple Settings", None, Sub(f)
                                               Ui.Find(Of RadioButton)(f, "RBstart").Checked = True
                                               Ui.Find(Of TextBox)(f, "TBtime").Text = "5"
@@ -165,7 +165,7 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub J8_system_status_shows_status_expiry_and_activation()
+    Public Sub system_status_shows_status_expiry_and_activation()
         Call New registry().write_registry_valye(Host.Hive, "_status", "Last sync: 3 contacts", True)
         ThisAddIn.PGexpirationDate = "1/2/2027"
         ThisAddIn.PGregistrationid = "0"
@@ -176,7 +176,7 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub J9_about_shows_the_assembly_version()
+    Public Sub about_shows_the_assembly_version()
         Dim shown As String = Nothing
         Ui.Click("About", None, Sub(f) shown = f.Controls.Cast(Of Control)().Single(Function(c) c.Name = "LabelVersion").Text)
         Assert.Equal("Version 2.0.0.0", shown)

@@ -2,7 +2,7 @@ Imports System.Xml.Linq
 Imports Outlook = Microsoft.Office.Interop.Outlook
 
 ''' <summary>
-''' J11-J13: the sync in both directions and the automatic sync, through the menu and activate_sync,
+''' The sync in both directions and the automatic sync, through the menu and activate_sync,
 ''' against the test database and the stand-in Outlook store.
 ''' </summary>
 Public Class SyncTests
@@ -33,7 +33,7 @@ Public Class SyncTests
     End Function
 
     <Fact>
-    Public Sub J11_xtuple_to_outlook_fills_every_folder_and_a_second_run_only_updates()
+    Public Sub xtuple_to_outlook_fills_every_folder_and_a_second_run_only_updates()
         Dim shown As String = Host.Sync("Sync xTuple --> Outlook")
         Assert.Equal("xTuple --> Outlook: 1 contacts, 5 to-dos, 1 project tasks, 1 alarms (8 new)", shown)
         Dim ann As Outlook.ContactItem = Host.Items("PGcontactfolder").Cast(Of Outlook.ContactItem)().Single()
@@ -64,7 +64,7 @@ Public Class SyncTests
     End Sub
 
     <Fact>
-    Public Sub J12_outlook_to_xtuple_writes_back_changes_and_stores_each_mail_once()
+    Public Sub outlook_to_xtuple_writes_back_changes_and_stores_each_mail_once()
         pg.pg_execute("INSERT INTO cmnttype (cmnttype_name, cmnttype_descrip) VALUES ('OUTLOOK', 'From Outlook')")
         Host.Sync("Sync xTuple --> Outlook")
         Dim ann As Outlook.ContactItem = Host.Items("PGcontactfolder")(0)
@@ -131,7 +131,7 @@ Public Class SyncTests
     End Sub
 
     <Fact>
-    Public Sub J13_start_syncs_once_at_load_and_auto_again_every_interval()
+    Public Sub start_syncs_once_at_load_and_auto_again_every_interval()
         ThisAddIn.PGhowtoactivate = "start"
         ThisAddIn.activate_sync()
         Host.WaitFor(Function() Host.Items("PGcontactfolder").Count = 1)
