@@ -1,4 +1,4 @@
-' Stand-in for Outlook: shows a window whose menuBar bar is the command bars' ActiveMenuBar and loads
+' Stand-in for Outlook: shows a window whose menu bar is the command bars' ActiveMenuBar and loads
 ' the add-in named on the command line as VSTO does, in an AppDomain whose configuration file is
 ' the add-in's .dll.config.
 ' Usage: mono OutlookHost.exe <add-in .dll> [store .xml, default outlook-store.xml]
