@@ -139,10 +139,17 @@ Public Class Progress
         Return item
     End Function
 
+    ''' <summary>
+    ''' The four to-do folders, in the order of todoitem_kind: incident, opportunity, account, plain.
+    ''' </summary>
+    Private Shared Function todo_folders() As String()
+        Return {ThisAddIn.PGincidentsfolder, ThisAddIn.PGopportunityfolder, ThisAddIn.PGaccountsfolder, ThisAddIn.PGtodosfolder}
+    End Function
+
     Private Function sync_to_outlook() As String
         Dim contacts As Integer = sync_folder(ThisAddIn.PGcontactfolder, Outlook.OlItemType.olContactItem, AddressOf contacts_to_outlook)
         Dim todos As DataTable = pg.pg_query("SELECT todoitem_id, todoitem_name, todoitem_description, todoitem_status, todoitem_start_date, todoitem_due_date, todoitem_notes, CASE WHEN todoitem_incdt_id IS NOT NULL THEN 0 WHEN todoitem_ophead_id IS NOT NULL THEN 1 WHEN todoitem_crmacct_id IS NOT NULL THEN 2 ELSE 3 END AS todoitem_kind FROM todoitem WHERE todoitem_active AND todoitem_username IN (?, ?) ORDER BY todoitem_id", ThisAddIn.PGuser, ThisAddIn.PGadditionaluser)
-        Dim paths As String() = {ThisAddIn.PGincidentsfolder, ThisAddIn.PGopportunityfolder, ThisAddIn.PGaccountsfolder, ThisAddIn.PGtodosfolder}
+        Dim paths As String() = todo_folders()
         Dim todocount As Integer = 0
         For kind As Integer = 0 To 3
             Dim rows As DataRow() = todos.Select("todoitem_kind = " & kind)
@@ -218,7 +225,7 @@ Public Class Progress
         Dim cutoff As Date = Date.Today.AddDays(ThisAddIn.PGsyncbackdays)
         Dim contacts As Integer = sync_folder(ThisAddIn.PGcontactfolder, Outlook.OlItemType.olContactItem, Function(folder) contacts_to_xtuple(folder, cutoff))
         Dim todos As Integer = 0
-        For Each path As String In {ThisAddIn.PGincidentsfolder, ThisAddIn.PGopportunityfolder, ThisAddIn.PGaccountsfolder, ThisAddIn.PGtodosfolder}
+        For Each path As String In todo_folders()
             todos += sync_folder(path, Outlook.OlItemType.olTaskItem, Function(folder) todos_to_xtuple(folder, cutoff))
         Next
         Dim tasks As Integer = sync_folder(ThisAddIn.PGprojecttasksfolder, Outlook.OlItemType.olTaskItem, Function(folder) projecttasks_to_xtuple(folder, cutoff))
